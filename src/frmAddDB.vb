@@ -9,7 +9,7 @@ Public Class frmAddDB
     End Sub
 
     Private Sub frmAddDB_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawImage(New Bitmap(My.Forms.frmMain.strApppath & "\res\Create DB.jpg"), 0, 0)
+        e.Graphics.DrawImage(New Bitmap(My.Forms.frmMain.strApppath & "/res/Create DB.jpg"), 0, 0)
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
@@ -17,11 +17,11 @@ Public Class frmAddDB
             MsgBox("نام معتبر را وارد کنيد", MsgBoxStyle.Exclamation, "Empty Name")
         Else
             ' The file name uses the text as typed; only the blank check above trims it.
-            If File.Exists(My.Forms.frmMain.strApppath & "\Data Base\" & Me.txtDBName.Text & ".sdf") = False Then
+            If File.Exists(My.Forms.frmMain.strApppath & "/Data Base/" & Me.txtDBName.Text & ".sdf") = False Then
                 Cursor.Current = Cursors.WaitCursor
                 ' A new dictionary is a copy of Blank.sdf; overwrite False throws rather than
                 ' replace a file that appeared after the check.
-                File.Copy(My.Forms.frmMain.strApppath & "\Blank.sdf", My.Forms.frmMain.strApppath & "\Data Base\" & Me.txtDBName.Text & ".sdf", False)
+                File.Copy(My.Forms.frmMain.strApppath & "/Blank.sdf", My.Forms.frmMain.strApppath & "/Data Base/" & Me.txtDBName.Text & ".sdf", False)
                 Me.txtDBName.Text = ""
                 Me.Close()
             Else

@@ -25,48 +25,48 @@ Partial Public Class frmHelp
                 intPage = 2
                 ' Drawing straight onto the form shows the new page at once, and keeping it in b1
                 ' lets Paint redraw it later.
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner2.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner2.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
 
             ElseIf intPage = 2 Then
                 intPage = 3
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner3.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner3.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
 
 
             ElseIf intPage = 3 Then
                 intPage = 4
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner4.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner4.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
 
             ElseIf intPage = 4 Then
                 intPage = 5
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner5.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner5.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
             End If
 
         ElseIf e.KeyCode = Keys.Left Then
             If intPage = 2 Then
                 intPage = 1
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner1.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner1.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
 
 
             ElseIf intPage = 3 Then
                 intPage = 2
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner2.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner2.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
 
 
             ElseIf intPage = 4 Then
                 intPage = 3
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner3.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner3.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
 
 
             ElseIf intPage = 5 Then
                 intPage = 4
-                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner4.jpg")
+                b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner4.jpg")
                 Me.CreateGraphics.DrawImage(b1, 0, 0)
 
 
@@ -87,7 +87,7 @@ Partial Public Class frmHelp
     ''' b1 must be set here, before the first Paint, because Paint draws it unconditionally.
     ''' </summary>
     Private Sub frmHelp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        b1 = New System.Drawing.Bitmap(frmMain.strApppath & "\res\About Leitner1.jpg")
+        b1 = New System.Drawing.Bitmap(frmMain.strApppath & "/res/About Leitner1.jpg")
         intPage = 1
     End Sub
 

@@ -25,7 +25,7 @@ Partial Public Class frmHistory
         txtNewQuestion.Font = fnt
         Dim Cn As New SqlCeConnection
 
-        Cn.ConnectionString = "Data Source=" & frmMain.strApppath & "\Data Base\" & frmMain.strDBName & ".sdf;Password=""YOUR_DB_PASSWORD"""
+        Cn.ConnectionString = "Data Source=" & frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf;Password=""YOUR_DATABASE_PASSWORD"""
         Cn.Open()
         DA = New SqlCeDataAdapter("Select * from VocabTable", Cn)
         DT = New DataTable
@@ -96,7 +96,7 @@ Partial Public Class frmHistory
     End Sub
 
     Private Sub frmHistory_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
-        Dim b1 As New Bitmap(frmMain.strApppath & "\res\DB Status.jpg")
+        Dim b1 As New Bitmap(frmMain.strApppath & "/res/DB Status.jpg")
         e.Graphics.DrawImage(b1, 0, 0)
         e.Graphics.DrawString(intAll, fnt, New SolidBrush(Color.White), 15, 77)
         e.Graphics.DrawString(intFinish, fnt, New SolidBrush(Color.White), 15, 107)

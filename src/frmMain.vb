@@ -448,7 +448,7 @@ Public Class frmMain
 
         ListBox1.Font = New Font("Sylfaen", 15, FontStyle.Regular)
 
-        strApppath = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+        strApppath = IO.Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).LocalPath)
 
         SearchForDB()
 
@@ -465,7 +465,7 @@ Public Class frmMain
 
     Private Sub SearchForDB()
 
-        strDB = System.IO.Directory.GetFiles(strApppath & "\Data Base")
+        strDB = System.IO.Directory.GetFiles(strApppath & "/Data Base")
 
         ListBox1.Items.Clear()
 
@@ -474,10 +474,10 @@ Public Class frmMain
         Dim IntD As String
         For i = 0 To strDB.Length - 1
             If strDB(i).EndsWith(".sdf") Then
-                IntD = strDB(i).LastIndexOf("\")
+                IntD = strDB(i).LastIndexOf(IO.Path.DirectorySeparatorChar)
 
-                ' The substring starts at the last backslash and so keeps it. That is why 5
-                ' characters are dropped: "\Spanish.sdf" (12 characters) gives length 7 and
+                ' The substring starts at the last separator and so keeps it. That is why 5
+                ' characters are dropped: "/Spanish.sdf" (12 characters) gives length 7 and
                 ' "Spanish". EndsWith is case-sensitive, so a file ending in ".SDF" is not listed.
                 strS = strDB(i).Substring(IntD)
                 strL = strS.Length - 5
@@ -488,7 +488,7 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        e.Graphics.DrawImage(New Bitmap(strApppath & "\res\MainBack.jpg"), 0, 0)
+        e.Graphics.DrawImage(New Bitmap(strApppath & "/res/MainBack.jpg"), 0, 0)
         ' ListBox1 starts hidden in the designer and is shown only once the background has been
         ' drawn.
         ListBox1.Visible = True
@@ -500,7 +500,7 @@ Public Class frmMain
 
         Dim conS As New SqlServerCe.SqlCeConnection()
 
-        conS.ConnectionString = "Data Source=" & strApppath & "\Data Base\" & strDBName & ".sdf;Password=""YOUR_DATABASE_PASSWORD"""
+        conS.ConnectionString = "Data Source=" & strApppath & "/Data Base/" & strDBName & ".sdf;Password=""YOUR_DATABASE_PASSWORD"""
         conS.Open()
 
         DAV = New SqlServerCe.SqlCeDataAdapter("Select * from VocabTable", conS)
@@ -561,11 +561,13 @@ Public Class frmMain
             MenuItem15.Enabled = True
             MenuItem17.Enabled = True
             MenuItem2.Enabled = True
+            MenuItem4.Enabled = True
         Else
             MenuItem12.Enabled = False
             MenuItem15.Enabled = False
             MenuItem17.Enabled = False
             MenuItem2.Enabled = False
+            MenuItem4.Enabled = False
         End If
 
     End Sub

@@ -22,11 +22,11 @@ Public Class frmRename
             Me.Close()
             Exit Sub
         End If
-        If Not File.Exists(frmMain.strApppath & "\Data Base\" & txtDBName.Text & ".sdf") Then
+        If Not File.Exists(frmMain.strApppath & "/Data Base/" & txtDBName.Text & ".sdf") Then
             Cursor.Current = Cursors.WaitCursor
             ' Copy comes before delete, so if the copy throws the original file is left in place.
-            File.Copy(frmMain.strApppath & "\Data Base\" & frmMain.strDBName & ".sdf", frmMain.strApppath & "\Data Base\" & txtDBName.Text & ".sdf")
-            File.Delete(frmMain.strApppath & "\Data Base\" & frmMain.strDBName & ".sdf")
+            File.Copy(frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf", frmMain.strApppath & "/Data Base/" & txtDBName.Text & ".sdf")
+            File.Delete(frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf")
             txtDBName.Text = ""
             Me.Close()
         Else
@@ -41,7 +41,7 @@ Public Class frmRename
     End Sub
 
     Private Sub frmRename_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawImage(New Bitmap(frmMain.strApppath & "\res\ReName DB.jpg"), 0, 0)
+        e.Graphics.DrawImage(New Bitmap(frmMain.strApppath & "/res/ReName DB.jpg"), 0, 0)
     End Sub
 
 End Class

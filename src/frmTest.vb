@@ -820,7 +820,7 @@ Public Class frmTest
                         Me.str3 = str4
                         Me.str4 = strJavab
                 End Select
-                str = "\res\Back.jpg"
+                str = "/res/Back.jpg"
                 RefreshForm()
 
             Else
@@ -828,7 +828,7 @@ Public Class frmTest
                 ' vocabulary and updates the boxes. Then this form closes and the end dialog is
                 ' shown.
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-                str = "\res\Back.jpg"
+                str = "/res/Back.jpg"
                 RefreshForm()
                 .SaveVocabs()
                 .SetBox()
@@ -855,13 +855,13 @@ Public Class frmTest
         ' Back1 to Back4 mark which slot held the right answer.
         Select Case intRndJavab
             Case 1
-                str = "\res\Back1.jpg"
+                str = "/res/Back1.jpg"
             Case 2
-                str = "\res\Back2.jpg"
+                str = "/res/Back2.jpg"
             Case 3
-                str = "\res\Back3.jpg"
+                str = "/res/Back3.jpg"
             Case 4
-                str = "\res\Back4.jpg"
+                str = "/res/Back4.jpg"
         End Select
         RefreshForm()
         ' A right answer moves on at once. A wrong one leaves the marked answer on screen until
@@ -902,7 +902,7 @@ Public Class frmTest
     Private Sub frmTest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         fnt = New Font("Arial", 13, FontStyle.Regular)
         largfnt = New Font("PI Othmanic Quran v8", 20, FontStyle.Regular)
-        str = "\res\Back.jpg"
+        str = "/res/Back.jpg"
         ' b1 must hold an image before the first Paint, which draws it without a check.
         b1 = New Bitmap(frmMain.strApppath & str)
         intTodayCorrect = 0
