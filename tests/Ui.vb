@@ -24,30 +24,31 @@ Module Ui
     ''' <summary>Runs body on the forms' thread and rethrows what it throws.</summary>
     Sub Run(ByVal body As Action)
         If Worker Is Nothing Then
-            Worker = New Threading.Thread(Sub()
-                                    Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
-                                    For Each a In Work.GetConsumingEnumerable()
-                                        a()
-                                    Next
-                                End Sub)
+            Worker = New Threading.Thread(
+                Sub()
+                    Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
+                    For Each a In Work.GetConsumingEnumerable()
+                        a()
+                    Next
+                End Sub)
             Worker.IsBackground = True
             Worker.SetApartmentState(Threading.ApartmentState.STA)
             Worker.Start()
         End If
         Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
-        Using done As New Threading.ManualResetEventSlim
-            Work.Add(Sub()
-                         Try
-                             Steps.Clear()
-                             Captions.Clear()
-                             body()
-                         Catch ex As Exception
-                             failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
-                         End Try
-                         done.Set()
-                     End Sub)
-            done.Wait()
-        End Using
+        Dim done As New Threading.ManualResetEventSlim
+        Work.Add(Sub()
+                     Try
+                         Steps.Clear()
+                         Captions.Clear()
+                         body()
+                     Catch ex As Exception
+                         failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                     End Try
+                     done.Set()
+                 End Sub)
+        ' A dialog that no step closes would keep the thread waiting.
+        If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("A dialog stayed open.")
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
