@@ -57,6 +57,10 @@ Partial Public Class frmHistory
         intFinish = 0
         intRemain = 0
         intReady = 0
+        blnBox2 = False
+        blnBox3 = False
+        blnBox4 = False
+        blnBox5 = False
         intAll = DT.Rows.Count
         For i = 0 To DT2.Rows.Count - 1
             ' blnBox has 31 slots (0 to 30), so BoxTable may have at most 31 rows.

@@ -74,7 +74,7 @@ Public Class DictionaryTests
     <Fact>
     Sub StatusCountsTheWordsAndSavesTheDailyCount()
         Run(Sub()
-                Dim main = StartMain("English")
+                Dim main = StartMain("English", "French")
                 ' Box 2 is full, so its last slot is due, with two of the three new words.
                 AddWords("English", "1", "1", "1", "Finished", "2-2", "3-4")
                 SetBoxRows("English", 0, 1)
@@ -92,6 +92,16 @@ Public Class DictionaryTests
                 main.MenuItem17.PerformClick()
                 Assert.Equal(New Object() {6, 1, 5, 3}, counts)
                 Assert.Equal("5", Query("English", "Select * from BoxTable").Rows(1)(2))
+                ' The same form then shows a dictionary whose box 2 is not full: nothing is due.
+                AddWords("French", "2-2")
+                SelectDictionary(main, "French")
+                Later(Function()
+                          counts = {Field(Forms.frmHistory, "intReady")}
+                          Forms.frmHistory.MenuItem1.PerformClick()
+                          Return True
+                      End Function)
+                main.MenuItem17.PerformClick()
+                Assert.Equal(New Object() {0}, counts)
             End Sub)
     End Sub
 
