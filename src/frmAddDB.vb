@@ -13,15 +13,16 @@ Public Class frmAddDB
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        If Me.txtDBName.Text.Trim = String.Empty Then
+        ' A folder separator or another character barred from file names is refused as well.
+        If Me.txtDBName.Text.Trim = String.Empty Or Me.txtDBName.Text.IndexOfAny(Path.GetInvalidFileNameChars) >= 0 Then
             MsgBox("نام معتبر را وارد کنيد", MsgBoxStyle.Exclamation, "Empty Name")
         Else
-            ' The file name uses the text as typed; only the blank check above trims it.
-            If File.Exists(My.Forms.frmMain.strApppath & "/Data Base/" & Me.txtDBName.Text & ".sdf") = False Then
+            ' The file name is the text without leading or trailing spaces.
+            If File.Exists(My.Forms.frmMain.strApppath & "/Data Base/" & Me.txtDBName.Text.Trim & ".sdf") = False Then
                 Cursor.Current = Cursors.WaitCursor
                 ' A new dictionary is a copy of Blank.sdf; overwrite False throws rather than
                 ' replace a file that appeared after the check.
-                File.Copy(My.Forms.frmMain.strApppath & "/Blank.sdf", My.Forms.frmMain.strApppath & "/Data Base/" & Me.txtDBName.Text & ".sdf", False)
+                File.Copy(My.Forms.frmMain.strApppath & "/Blank.sdf", My.Forms.frmMain.strApppath & "/Data Base/" & Me.txtDBName.Text.Trim & ".sdf", False)
                 Me.txtDBName.Text = ""
                 Me.Close()
             Else

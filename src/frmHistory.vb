@@ -36,9 +36,9 @@ Partial Public Class frmHistory
         DA2.Fill(DT2)
         ' Column 2 of BoxTable row 0 holds the last test date as text. It is matched against
         ' today's or yesterday's date string; any other value is shown as stored.
-        If DT2.Rows(0)(2).ToString = Date.Today.ToString.Substring(0, 9) Then
+        If DT2.Rows(0)(2).ToString = Date.Today.ToShortDateString Then
             strLastTest = "Today"
-        ElseIf DT2.Rows(0)(2).ToString = Date.Today.AddDays(-1).ToString.Substring(0, 9) Then
+        ElseIf DT2.Rows(0)(2).ToString = Date.Today.AddDays(-1).ToShortDateString Then
             strLastTest = "Yesterday"
         Else
             strLastTest = DT2.Rows(0)(2).ToString
@@ -107,13 +107,15 @@ Partial Public Class frmHistory
         e.Graphics.DrawString(intRemain, fnt, New SolidBrush(Color.White), 15, 137)
         e.Graphics.DrawString(intReady, fnt, New SolidBrush(Color.White), 15, 167)
         e.Graphics.DrawString(strLastTest, fnt, New SolidBrush(Color.White), 15, 195)
+        b1.Dispose()
         
 
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        ' Abs stores a negative entry as positive. CInt throws on empty or non-numeric text.
-        DT2.Rows(1)(2) = (Math.Abs(CInt(txtNewQuestion.Text)).ToString)
+        ' Abs stores a negative entry as positive. Val reads empty or non-numeric text as 0, as
+        ' GetStatistic does.
+        DT2.Rows(1)(2) = (Math.Abs(CInt(Val(txtNewQuestion.Text))).ToString)
         ' The builder derives the UPDATE from DA2's select, which needs a primary key on BoxTable.
         Dim Cb As New SqlCeCommandBuilder(DA2)
         DA2.UpdateCommand = Cb.GetUpdateCommand

@@ -95,9 +95,9 @@ Public Class frmMain
         dtBox.Rows(26).Item(1) = Box5_13
         dtBox.Rows(27).Item(1) = Box5_14
         dtBox.Rows(28).Item(1) = Box5_15
-        ' Uses the same nine-character cut as the check in MenuItem12_Click. The two must stay
+        ' Uses the same short date as the check in MenuItem12_Click. The two must stay
         ' identical or the stamp never matches.
-        dtBox.Rows(0).Item(2) = DateTime.Today.ToString.Substring(0, 9)
+        dtBox.Rows(0).Item(2) = DateTime.Today.ToShortDateString
 
 
 
@@ -514,15 +514,29 @@ Public Class frmMain
 
 
         ' Row 0, column 2 holds the date of the last quiz. A match means today's quiz already ran.
-        If dtBox.Rows.Item(0).Item(2) = DateTime.Today.ToString.Substring(0, 9) Then
+        If dtBox.Rows.Item(0).Item(2) = DateTime.Today.ToShortDateString Then
             MsgBox("شما آزمون امروز خود را انجام داده ايد", MsgBoxStyle.Information, "Today Test")
+            conS.Close()
             Cursor.Current = Cursors.Default
             Exit Sub
         Else
 
-            ' Fewer than 4 words is rejected before any flag is read or moved.
-            If dtVocab.Rows.Count < 4 Then
+            ' Each word needs three others that differ from it in word and meaning, and among
+            ' themselves in meaning, or NextQuestion finds no wrong choices for it.
+            Dim blnFew As Boolean = dtVocab.Rows.Count < 4
+            For Each r As DataRow In dtVocab.Rows
+                Dim lstOther As New List(Of Object)
+                For Each o As DataRow In dtVocab.Rows
+                    If o(1) <> r(1) And o(2) <> r(2) And Not lstOther.Contains(o(2)) Then lstOther.Add(o(2))
+                    If lstOther.Count = 3 Then Exit For
+                Next
+                If lstOther.Count < 3 Then blnFew = True
+            Next
+
+            ' Too few words is rejected before any flag is read or moved.
+            If blnFew Then
                 MsgBox("تعداد لغات براي شروع آزمون کم است", MsgBoxStyle.Information, "Not Enough Words")
+                conS.Close()
                 Cursor.Current = Cursors.Default
                 Exit Sub
             End If
@@ -531,12 +545,13 @@ Public Class frmMain
             GetBox()
             Start()
 
-            ' With nothing to ask, SetBox still saves the moved flags and stamps today, so another
-            ' attempt today is blocked. Status changes Start made in dtVocab are not saved on this
-            ' path.
+            ' With nothing to ask, the words Start moved and the moved flags are still saved, and
+            ' SetBox stamps today, so another attempt today is blocked.
             If intTodaysCount = 0 Then
                 MsgBox("سوالي براي امروز موجود نيست", MsgBoxStyle.Information, "No Question")
+                SaveVocabs()
                 SetBox()
+                conS.Close()
                 Cursor.Current = Cursors.Default
                 Exit Sub
             End If

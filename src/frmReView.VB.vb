@@ -25,6 +25,7 @@ Public Class frmReView
     ''' step.
     ''' </summary>
     Private Sub RefreshForm()
+        If b1 IsNot Nothing Then b1.Dispose()
         b1 = New Bitmap(frmMain.strApppath & str)
         Me.CreateGraphics.DrawImage(b1, 0, 0)
         ' Centres on x = 120, about half the 238-pixel width: a 60-pixel string starts at 90.
@@ -52,6 +53,7 @@ Public Class frmReView
         RefreshForm()
     End Sub
     Private Sub frmReView_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+        If b1 IsNot Nothing Then b1.Dispose()
         b1 = New Bitmap(frmMain.strApppath & str)
         e.Graphics.DrawImage(b1, 0, 0)
         ll = (120 - (frmTest.MeasureString2(strVocab) / 2))

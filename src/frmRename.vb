@@ -11,8 +11,9 @@ Public Class frmRename
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        ' Names made only of spaces count as empty.
-        If txtDBName.Text.Trim = String.Empty Then
+        ' Names made only of spaces count as empty. A folder separator or another character barred
+        ' from file names is refused as well.
+        If txtDBName.Text.Trim = String.Empty Or txtDBName.Text.IndexOfAny(Path.GetInvalidFileNameChars) >= 0 Then
             MsgBox("نام معتبر را وارد کنيد", MsgBoxStyle.Critical, "Empty Name")
             Exit Sub
         End If
@@ -22,10 +23,10 @@ Public Class frmRename
             Me.Close()
             Exit Sub
         End If
-        If Not File.Exists(frmMain.strApppath & "/Data Base/" & txtDBName.Text & ".sdf") Then
+        If Not File.Exists(frmMain.strApppath & "/Data Base/" & txtDBName.Text.Trim & ".sdf") Then
             Cursor.Current = Cursors.WaitCursor
             ' Copy comes before delete, so if the copy throws the original file is left in place.
-            File.Copy(frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf", frmMain.strApppath & "/Data Base/" & txtDBName.Text & ".sdf")
+            File.Copy(frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf", frmMain.strApppath & "/Data Base/" & txtDBName.Text.Trim & ".sdf")
             File.Delete(frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf")
             txtDBName.Text = ""
             Me.Close()

@@ -767,7 +767,7 @@ Public Class frmTest
                     ' Rejection sampling: each loop retries until its row differs in word and
                     ' translation from the asked word and from the distractors already chosen. If
                     ' dtVocab has fewer than three other rows with distinct translations, these
-                    ' loops never end.
+                    ' loops never end, so frmMain.MenuItem12_Click does not start such a quiz.
                     intRnd1 = CInt((.dtVocab.Rows.Count - 1) * Rnd())
                     'Makhraj hay ghair az deghgh intekhab shavand
                 Loop While .dtVocab.Rows(intRnd1)(1) = strVocab Or _
@@ -880,6 +880,7 @@ Public Class frmTest
         End If
         ' Drawing straight onto the form shows the new picture at once. Keeping it in b1 lets
         ' frmTest_Paint redraw the same background later.
+        b1.Dispose()
         b1 = New Bitmap(frmMain.strApppath & str)
         Me.CreateGraphics.DrawImage(b1, 0, 0)
         ' Text is centred on x = 120 of the 238-pixel-wide client, so a width of 60 puts the left
@@ -1031,7 +1032,8 @@ Public Class frmTest
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         With frmMain
             'In gozine baray ja dadane sefr dar rooz estefade mishe
-            If strVocab.Trim = String.Empty Then
+            ' While an answer is shown, the word at intRndTartib has already been removed.
+            If strVocab.Trim = String.Empty Or blnTap = True Then
                 Exit Sub
             End If
             ' Same bookkeeping as a wrong tap, without needing a tap.
@@ -1048,7 +1050,7 @@ Public Class frmTest
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         With frmMain
             'In gozine mavaghe daneste kalame ta kalameye badi miravad
-            If strVocab.Trim = String.Empty Then
+            If strVocab.Trim = String.Empty Or blnTap = True Then
                 Exit Sub
             End If
             ' "Finished" is stored in place of a stage from L2, and the word counts as correct for

@@ -28,10 +28,11 @@ Public Class DictionaryTests
                 Dim main = StartMain("English")
                 Dim form = Forms.frmAddDB
                 Later(Submit(form.txtDBName, "  ", form.MenuItem2), CloseMessage(),
+                      Submit(form.txtDBName, "a/b", form.MenuItem2), CloseMessage(),
                       Submit(form.txtDBName, "English", form.MenuItem2), CloseMessage(),
                       Submit(form.txtDBName, "Spanish", form.MenuItem2))
                 main.MenuItem14.PerformClick()
-                Assert.Equal({"Empty Name", "File Exist"}, Captions)
+                Assert.Equal({"Empty Name", "Empty Name", "File Exist"}, Captions)
                 Assert.Equal({"English.sdf", "Spanish.sdf"}, Files())
                 Assert.Equal(IO.File.ReadAllBytes(AppPath & "/Blank.sdf"), IO.File.ReadAllBytes(DbPath("Spanish")))
                 Assert.Equal({"English", "Spanish"}, Listed(main))
@@ -46,9 +47,10 @@ Public Class DictionaryTests
                 SelectDictionary(main, "English")
                 Dim form = Forms.frmRename
                 Later(Submit(form.txtDBName, "French", form.MenuItem2), CloseMessage(),
+                      Submit(form.txtDBName, "a/b", form.MenuItem2), CloseMessage(),
                       Submit(form.txtDBName, "Persian", form.MenuItem2))
                 main.MenuItem4.PerformClick()
-                Assert.Equal({"File Exist"}, Captions)
+                Assert.Equal({"File Exist", "Empty Name"}, Captions)
                 Assert.Equal({"French.sdf", "Persian.sdf"}, Files())
                 Assert.Equal({"1"}, Stages("Persian"))
                 Assert.Equal({"French", "Persian"}, Listed(main))
@@ -92,16 +94,19 @@ Public Class DictionaryTests
                 main.MenuItem17.PerformClick()
                 Assert.Equal(New Object() {6, 1, 5, 3}, counts)
                 Assert.Equal("5", Query("English", "Select * from BoxTable").Rows(1)(2))
-                ' The same form then shows a dictionary whose box 2 is not full: nothing is due.
+                ' The same form then shows a dictionary whose box 2 is not full: nothing is due. A
+                ' daily count that is not a number is saved as 0.
                 AddWords("French", "2-2")
                 SelectDictionary(main, "French")
                 Later(Function()
                           counts = {Field(Forms.frmHistory, "intReady")}
-                          Forms.frmHistory.MenuItem1.PerformClick()
+                          Forms.frmHistory.txtNewQuestion.Text = "abc"
+                          Forms.frmHistory.MenuItem2.PerformClick()
                           Return True
                       End Function)
                 main.MenuItem17.PerformClick()
                 Assert.Equal(New Object() {0}, counts)
+                Assert.Equal("0", Query("French", "Select * from BoxTable").Rows(1)(2))
             End Sub)
     End Sub
 

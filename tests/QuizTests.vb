@@ -18,7 +18,11 @@ Public Class QuizTests
                                  If Not test.Visible OrElse Field(test, "blnTap") Then Return False
                                  Select Case plan.Dequeue()
                                      Case "right" : Tap(test, Field(test, "intRndJavab"))
-                                     Case "wrong" : Tap(test, Field(test, "intRndJavab") Mod 4 + 1)
+                                     Case "wrong"
+                                         Tap(test, Field(test, "intRndJavab") Mod 4 + 1)
+                                         ' While the answer is shown, the word is gone: both items do nothing.
+                                         test.MenuItem2.PerformClick()
+                                         test.MenuItem3.PerformClick()
                                      Case "unknown" : test.MenuItem2.PerformClick()
                                      Case "known" : test.MenuItem3.PerformClick()
                                  End Select
@@ -50,29 +54,34 @@ Public Class QuizTests
                 Assert.Equal({"1", "1", "2-2", "2-2", "2-2", "Finished"}, vocab.Select(Function(r) CStr(r(3))).OrderBy(Function(s) s))
                 Assert.Equal(vocab.Where(Function(r) r(3) = "1").Select(Function(r) CStr(r(1))).OrderBy(Function(s) s), reviewed.OrderBy(Function(s) s))
                 Dim box = Query("English", "Select * from BoxTable")
-                Assert.Equal(Date.Today.ToString.Substring(0, 9), box.Rows(0)(2))
+                Assert.Equal(Date.Today.ToShortDateString, box.Rows(0)(2))
                 ' New words went to 2-2, the slot of row 1.
                 Assert.Equal({False, True}, {box.Rows(0)(1), box.Rows(1)(1)})
             End Sub)
     End Sub
 
     <Theory>
-    <InlineData(3, "10", False, "Not Enough Words")>
-    <InlineData(6, "10", True, "Today Test")>
-    <InlineData(6, "0", False, "No Question")>
-    Sub StartRefusesWithItsMessage(ByVal words As Integer, ByVal daily As String, ByVal takenToday As Boolean, ByVal caption As String)
+    <InlineData(6, 3, "1", "10", False, "Not Enough Words", "1")>
+    <InlineData(6, 6, "1", "10", True, "Today Test", "1")>
+    <InlineData(6, 6, "2-1", "0", False, "No Question", "2-2")>
+    Sub StartRefusesWithItsMessage(ByVal words As Integer, ByVal meanings As Integer, ByVal stage As String, ByVal daily As String, ByVal takenToday As Boolean, ByVal caption As String, ByVal savedStage As String)
         Run(Sub()
                 Dim main = StartMain("English")
-                AddWords("English", Enumerable.Repeat("1", words).ToArray())
+                AddWords("English", Enumerable.Repeat(stage, words).ToArray())
+                ' With three meanings, each word has only two other meanings for its wrong choices.
+                Exec("English", "UPDATE VocabTable SET Meaning = 'meaning' || (ID % @p0)", meanings)
+                ' Box 2 is full: with nothing to ask, its 2-1 words still move on to 2-2.
+                SetBoxRows("English", 0, 1)
                 SetBoxText("English", 1, daily)
-                If takenToday Then SetBoxText("English", 0, Date.Today.ToString.Substring(0, 9))
+                If takenToday Then SetBoxText("English", 0, Date.Today.ToShortDateString)
                 SelectDictionary(main, "English")
                 Later(CloseMessage())
                 main.MenuItem12.PerformClick()
                 Assert.Equal({caption}, Captions)
                 Assert.False(Forms.frmTest.Visible)
                 ' Even with nothing to ask, the day counts as taken.
-                Assert.Equal(If(caption = "Not Enough Words", "", Date.Today.ToString.Substring(0, 9)), Query("English", "Select * from BoxTable").Rows(0)(2))
+                Assert.Equal(If(caption = "Not Enough Words", "", Date.Today.ToShortDateString), Query("English", "Select * from BoxTable").Rows(0)(2))
+                Assert.Equal(Enumerable.Repeat(savedStage, words), Stages("English"))
             End Sub)
     End Sub
 
