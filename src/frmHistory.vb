@@ -1,4 +1,3 @@
-Imports System.Data
 Imports System.Data.SqlServerCe
 Partial Public Class frmHistory
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,3 @@
-Imports System.Drawing.Bitmap
-
 Public Class frmReView
 
     Private Sub frmReView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -1,6 +1,3 @@
-Imports System.data
-Imports Microsoft.VisualBasic
-
 ''' <summary>
 ''' Quiz screen. It draws all text itself over a background picture and maps taps to the four answer
 ''' slots by their coordinates.
