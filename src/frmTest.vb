@@ -8,7 +8,7 @@ Public Class frmTest
     ''' Counts right answers and words marked as known in this test; frmTest_Load resets it to 0.
     ''' </summary>
     Public intTodayCorrect As Integer
-    Private i, intRndTartib, intRnd1, intRnd2, intRnd3, intRndJavab, tt As Integer
+    Private intRndTartib, intRnd1, intRnd2, intRnd3, intRndJavab, tt As Integer
     Private str, strVocab, strJavab, str1, str2, str3, str4 As String
     Private b1 As Bitmap
     Public fnt, largfnt As Font
@@ -23,7 +23,7 @@ Public Class frmTest
     ''' widths. It returns 0 for an empty or all-space string, and characters in neither table count
     ''' 11.
     ''' </summary>
-    Public Function MeasureString(ByVal str As String)
+    Public Function MeasureString(ByVal str As String) As Integer
 
         If str.Trim = String.Empty Then
             Return 0
@@ -32,8 +32,6 @@ Public Class frmTest
         Dim i As Integer
         Dim width As Integer = 0
         Dim result As Integer
-        Dim charwidth As Integer
-        width = 0
 
         ' The space appended above keeps Chars(i + 1) valid for the last real character. This
         ' bound stops before that added space, so only the input's own characters are measured.
@@ -544,7 +542,7 @@ Public Class frmTest
     ''' Estimates the pixel width of the headword drawn in largfnt. It returns 0 for an empty or
     ''' all-space string, and unlisted characters count 11 before the 2 is taken off.
     ''' </summary>
-    Public Function MeasureString2(ByVal str As String)
+    Public Function MeasureString2(ByVal str As String) As Integer
         Dim result, width, i As Integer
         If str.Trim = String.Empty Then
             Return 0
@@ -744,7 +742,7 @@ Public Class frmTest
     ''' right one, then draws them. When L1 is empty it ends the test instead.
     ''' </summary>
     Private Sub NextQuestion()
-        Dim str2, str3, str4 As String
+        Dim strWrong1, strWrong2, strWrong3 As String
         With frmMain
 
             If .L1.Items.Count > 0 Then
@@ -789,33 +787,31 @@ Public Class frmTest
                 ' gives 4. Slots 1 and 4 are half as likely as 2 and 3. The three distractors fill
                 ' the other slots in order.
                 intRndJavab = CInt((Rnd() * 3) + 1)
-                str2 = .dtVocab.Rows(intRnd1)(2)
-                str3 = .dtVocab.Rows(intRnd2)(2)
-                str4 = .dtVocab.Rows(intRnd3)(2)
+                strWrong1 = .dtVocab.Rows(intRnd1)(2)
+                strWrong2 = .dtVocab.Rows(intRnd2)(2)
+                strWrong3 = .dtVocab.Rows(intRnd3)(2)
 
                 Select Case intRndJavab
                     Case 1
-                        ' The locals str2 to str4 shadow the fields of the same names. Me. is what
-                        ' writes the fields that RefreshForm and frmTest_Paint draw.
-                        Me.str2 = str2
-                        Me.str3 = str3
-                        Me.str4 = str4
-                        Me.str1 = strJavab
+                        str2 = strWrong1
+                        str3 = strWrong2
+                        str4 = strWrong3
+                        str1 = strJavab
                     Case 2
-                        Me.str1 = str2
-                        Me.str3 = str3
-                        Me.str4 = str4
-                        Me.str2 = strJavab
+                        str1 = strWrong1
+                        str3 = strWrong2
+                        str4 = strWrong3
+                        str2 = strJavab
                     Case 3
-                        Me.str1 = str2
-                        Me.str2 = str3
-                        Me.str4 = str4
-                        Me.str3 = strJavab
+                        str1 = strWrong1
+                        str2 = strWrong2
+                        str4 = strWrong3
+                        str3 = strJavab
                     Case 4
-                        Me.str1 = str2
-                        Me.str2 = str3
-                        Me.str3 = str4
-                        Me.str4 = strJavab
+                        str1 = strWrong1
+                        str2 = strWrong2
+                        str3 = strWrong3
+                        str4 = strJavab
                 End Select
                 str = "/res/Back.jpg"
                 RefreshForm()
