@@ -24,13 +24,13 @@ Public Class frmReView
     ''' </summary>
     Private Sub RefreshForm()
         If b1 IsNot Nothing Then b1.Dispose()
-        b1 = New Bitmap(frmMain.strApppath & str)
+        b1 = New Bitmap(frmMain.strApppath & strBack)
         Me.CreateGraphics.DrawImage(b1, 0, 0)
         ' Centres on x = 120, about half the 238-pixel width: a 60-pixel string starts at 90.
-        ll = (120 - (frmTest.MeasureString2(strVocab) / 2))
-        Me.CreateGraphics.DrawString(strVocab, frmTest.largfnt, New SolidBrush(Color.Black), ll, 86)
-        ll = (120 - (frmTest.MeasureString(strAnswer) / 2))
-        Me.CreateGraphics.DrawString(strAnswer, frmTest.fnt, New SolidBrush(Color.Black), ll, 166)
+        intLeft = (120 - (frmTest.MeasureString2(strVocab) / 2))
+        Me.CreateGraphics.DrawString(strVocab, frmTest.largfnt, New SolidBrush(Color.Black), intLeft, 86)
+        intLeft = (120 - (frmTest.MeasureString(strAnswer) / 2))
+        Me.CreateGraphics.DrawString(strAnswer, frmTest.fnt, New SolidBrush(Color.Black), intLeft, 166)
     End Sub
 
 
@@ -52,12 +52,12 @@ Public Class frmReView
     End Sub
     Private Sub frmReView_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         If b1 IsNot Nothing Then b1.Dispose()
-        b1 = New Bitmap(frmMain.strApppath & str)
+        b1 = New Bitmap(frmMain.strApppath & strBack)
         e.Graphics.DrawImage(b1, 0, 0)
-        ll = (120 - (frmTest.MeasureString2(strVocab) / 2))
-        e.Graphics.DrawString(strVocab, frmTest.largfnt, New SolidBrush(Color.Black), ll, 86)
-        ll = (120 - (frmTest.MeasureString(strAnswer) / 2))
-        e.Graphics.DrawString(strAnswer, frmTest.fnt, New SolidBrush(Color.Black), ll, 166)
+        intLeft = (120 - (frmTest.MeasureString2(strVocab) / 2))
+        e.Graphics.DrawString(strVocab, frmTest.largfnt, New SolidBrush(Color.Black), intLeft, 86)
+        intLeft = (120 - (frmTest.MeasureString(strAnswer) / 2))
+        e.Graphics.DrawString(strAnswer, frmTest.fnt, New SolidBrush(Color.Black), intLeft, 166)
     End Sub
 
     Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
@@ -66,7 +66,7 @@ Public Class frmReView
 
     Dim i As Integer
     Dim strVocab, strAnswer As String
-    Dim ll As Integer
+    Dim intLeft As Integer
     Dim b1 As Bitmap
-    Dim str As String = "/res/ReView.jpg"
+    Dim strBack As String = "/res/ReView.jpg"
 End Class

@@ -8,8 +8,8 @@ Public Class frmTest
     ''' Counts right answers and words marked as known in this test; frmTest_Load resets it to 0.
     ''' </summary>
     Public intTodayCorrect As Integer
-    Private intRndTartib, intRnd1, intRnd2, intRnd3, intRndJavab, tt As Integer
-    Private str, strVocab, strJavab, str1, str2, str3, str4 As String
+    Private intRndTartib, intRnd1, intRnd2, intRnd3, intRndJavab, intTicks As Integer
+    Private strBack, strVocab, strJavab, str1, str2, str3, str4 As String
     Private b1 As Bitmap
     Public fnt, largfnt As Font
     ''' <summary>
@@ -17,7 +17,7 @@ Public Class frmTest
     ''' meanwhile.
     ''' </summary>
     Private blnJavab As Boolean, blnTap As Boolean = False
-    Private ll As Integer
+    Private intLeft As Integer
     ''' <summary>
     ''' Estimates the pixel width of a Persian or Latin string drawn in fnt from fixed per-character
     ''' widths. It returns 0 for an empty or all-space string, and characters in neither table count
@@ -813,7 +813,7 @@ Public Class frmTest
                         str3 = strWrong3
                         str4 = strJavab
                 End Select
-                str = "/res/Back.jpg"
+                strBack = "/res/Back.jpg"
                 RefreshForm()
 
             Else
@@ -821,7 +821,7 @@ Public Class frmTest
                 ' vocabulary and updates the boxes. Then this form closes and the end dialog is
                 ' shown.
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-                str = "/res/Back.jpg"
+                strBack = "/res/Back.jpg"
                 RefreshForm()
                 .SaveVocabs()
                 .SetBox()
@@ -835,10 +835,10 @@ Public Class frmTest
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        tt = tt + 1
+        intTicks = intTicks + 1
         ' Acts on the second tick. The timer is disabled first so NextQuestion runs once per wrong
         ' answer.
-        If tt > 1 Then
+        If intTicks > 1 Then
             Timer2.Enabled = False
             NextQuestion()
         End If
@@ -848,13 +848,13 @@ Public Class frmTest
         ' Back1 to Back4 mark which slot held the right answer.
         Select Case intRndJavab
             Case 1
-                str = "/res/Back1.jpg"
+                strBack = "/res/Back1.jpg"
             Case 2
-                str = "/res/Back2.jpg"
+                strBack = "/res/Back2.jpg"
             Case 3
-                str = "/res/Back3.jpg"
+                strBack = "/res/Back3.jpg"
             Case 4
-                str = "/res/Back4.jpg"
+                strBack = "/res/Back4.jpg"
         End Select
         RefreshForm()
         ' A right answer moves on at once. A wrong one leaves the marked answer on screen until
@@ -862,7 +862,7 @@ Public Class frmTest
         If blnJavab = True Then
             NextQuestion()
         Else
-            tt = 0
+            intTicks = 0
             Timer2.Enabled = True
         End If
 
@@ -874,31 +874,31 @@ Public Class frmTest
         ' Drawing straight onto the form shows the new picture at once. Keeping it in b1 lets
         ' frmTest_Paint redraw the same background later.
         b1.Dispose()
-        b1 = New Bitmap(frmMain.strApppath & str)
+        b1 = New Bitmap(frmMain.strApppath & strBack)
         Me.CreateGraphics.DrawImage(b1, 0, 0)
         ' Text is centred on x = 120 of the 238-pixel-wide client, so a width of 60 puts the left
         ' edge at 90. The headword is measured with MeasureString2 to suit largfnt, and the
         ' choices with MeasureString.
-        ll = 120 - MeasureString2(strVocab) / 2
-        Me.CreateGraphics.DrawString(strVocab, largfnt, New SolidBrush(Color.Black), ll, 14)
-        ll = 120 - MeasureString(str1) / 2
+        intLeft = 120 - MeasureString2(strVocab) / 2
+        Me.CreateGraphics.DrawString(strVocab, largfnt, New SolidBrush(Color.Black), intLeft, 14)
+        intLeft = 120 - MeasureString(str1) / 2
         ' The y values 95, 138, 181 and 225 sit inside the tap bands checked in frmTest_MouseDown.
         ' Moving a line here means moving the matching band there.
-        Me.CreateGraphics.DrawString(str1, fnt, New SolidBrush(Color.Black), ll, 95)
-        ll = 120 - MeasureString(str2) / 2
-        Me.CreateGraphics.DrawString(str2, fnt, New SolidBrush(Color.Black), ll, 138)
-        ll = 120 - MeasureString(str3) / 2
-        Me.CreateGraphics.DrawString(str3, fnt, New SolidBrush(Color.Black), ll, 181)
-        ll = 120 - MeasureString(str4) / 2
-        Me.CreateGraphics.DrawString(str4, fnt, New SolidBrush(Color.Black), ll, 225)
+        Me.CreateGraphics.DrawString(str1, fnt, New SolidBrush(Color.Black), intLeft, 95)
+        intLeft = 120 - MeasureString(str2) / 2
+        Me.CreateGraphics.DrawString(str2, fnt, New SolidBrush(Color.Black), intLeft, 138)
+        intLeft = 120 - MeasureString(str3) / 2
+        Me.CreateGraphics.DrawString(str3, fnt, New SolidBrush(Color.Black), intLeft, 181)
+        intLeft = 120 - MeasureString(str4) / 2
+        Me.CreateGraphics.DrawString(str4, fnt, New SolidBrush(Color.Black), intLeft, 225)
 
     End Sub
     Private Sub frmTest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         fnt = New Font("Arial", 13, FontStyle.Regular)
         largfnt = New Font("PI Othmanic Quran v8", 20, FontStyle.Regular)
-        str = "/res/Back.jpg"
+        strBack = "/res/Back.jpg"
         ' b1 must hold an image before the first Paint, which draws it without a check.
-        b1 = New Bitmap(frmMain.strApppath & str)
+        b1 = New Bitmap(frmMain.strApppath & strBack)
         intTodayCorrect = 0
         NextQuestion()
         ' Restores the default cursor, which the end path of NextQuestion sets to the wait cursor.
@@ -1009,16 +1009,16 @@ Public Class frmTest
         End If
         ' Repaints from b1, so it shows the last background loaded by RefreshForm or frmTest_Load.
         e.Graphics.DrawImage(b1, 0, 0)
-        ll = 120 - MeasureString2(strVocab) / 2
-        e.Graphics.DrawString(strVocab, largfnt, New SolidBrush(Color.Black), ll, 14)
-        ll = 120 - MeasureString(str1) / 2
-        e.Graphics.DrawString(str1, fnt, New SolidBrush(Color.Black), ll, 95)
-        ll = 120 - MeasureString(str2) / 2
-        e.Graphics.DrawString(str2, fnt, New SolidBrush(Color.Black), ll, 138)
-        ll = 120 - MeasureString(str3) / 2
-        e.Graphics.DrawString(str3, fnt, New SolidBrush(Color.Black), ll, 181)
-        ll = 120 - MeasureString(str4) / 2
-        e.Graphics.DrawString(str4, fnt, New SolidBrush(Color.Black), ll, 225)
+        intLeft = 120 - MeasureString2(strVocab) / 2
+        e.Graphics.DrawString(strVocab, largfnt, New SolidBrush(Color.Black), intLeft, 14)
+        intLeft = 120 - MeasureString(str1) / 2
+        e.Graphics.DrawString(str1, fnt, New SolidBrush(Color.Black), intLeft, 95)
+        intLeft = 120 - MeasureString(str2) / 2
+        e.Graphics.DrawString(str2, fnt, New SolidBrush(Color.Black), intLeft, 138)
+        intLeft = 120 - MeasureString(str3) / 2
+        e.Graphics.DrawString(str3, fnt, New SolidBrush(Color.Black), intLeft, 181)
+        intLeft = 120 - MeasureString(str4) / 2
+        e.Graphics.DrawString(str4, fnt, New SolidBrush(Color.Black), intLeft, 225)
 
     End Sub
 
