@@ -414,8 +414,8 @@ Public Class frmMain
             ' intQuestion 10 and 25 words at status "1", the first 10 such rows are listed. Words
             ' listed from higher boxes are added on top. With intQuestion 0, no new word is
             ' listed.
-            If Val(intAsked) < Val(intQuestion) Then
-                If dtVocab.Rows.Item(i).Item(3) = "1" And (Val(intAsked) < Val(intQuestion)) Then
+            If intAsked < intQuestion Then
+                If dtVocab.Rows.Item(i).Item(3) = "1" Then
                     intAsked += 1
                     L1.Items.Add(i)
                     L2.Items.Add(strJaKhali)
@@ -470,19 +470,18 @@ Public Class frmMain
         ListBox1.Items.Clear()
 
         Dim i As Integer
-        Dim strL, strS As String
-        Dim IntD As String
+        Dim strS As String
+        Dim intD, intL As Integer
         For i = 0 To strDB.Length - 1
             If strDB(i).EndsWith(".sdf") Then
-                IntD = strDB(i).LastIndexOf(IO.Path.DirectorySeparatorChar)
+                intD = strDB(i).LastIndexOf(IO.Path.DirectorySeparatorChar)
 
                 ' The substring starts at the last separator and so keeps it. That is why 5
                 ' characters are dropped: "/Spanish.sdf" (12 characters) gives length 7 and
                 ' "Spanish". EndsWith is case-sensitive, so a file ending in ".SDF" is not listed.
-                strS = strDB(i).Substring(IntD)
-                strL = strS.Length - 5
-                Dim strSDB As String = strDB(i).Substring(IntD).Substring(1, strL)
-                ListBox1.Items.Add(strSDB)
+                strS = strDB(i).Substring(intD)
+                intL = strS.Length - 5
+                ListBox1.Items.Add(strS.Substring(1, intL))
             End If
         Next
     End Sub
@@ -588,7 +587,7 @@ Public Class frmMain
     End Sub
 
 
-    Private Sub MenuItem2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Cursor.Current = Cursors.WaitCursor
         frmDeleteDictionary.ShowDialog()
         SearchForDB()
