@@ -14,8 +14,8 @@ Partial Public Class frmHistory
     End Sub
 #End Region
     Dim fnt As Font
-    Dim DT, DT2 As DataTable
-    Dim DA, DA2 As SqlCeDataAdapter
+    Dim dtVocab, dtBox As DataTable
+    Dim DAV, DAB As SqlCeDataAdapter
     Dim intAll, intFinish, intRemain, intReady As Integer
     Dim strLastTest As String
     Dim blnBox(30) As Boolean, blnBox2, blnBox3, blnBox4, blnBox5 As Boolean
@@ -26,26 +26,26 @@ Partial Public Class frmHistory
 
         Cn.ConnectionString = "Data Source=" & frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf;Password=""YOUR_DATABASE_PASSWORD"""
         Cn.Open()
-        DA = New SqlCeDataAdapter("Select * from VocabTable", Cn)
-        DT = New DataTable
-        DA.Fill(DT)
+        DAV = New SqlCeDataAdapter("Select * from VocabTable", Cn)
+        dtVocab = New DataTable
+        DAV.Fill(dtVocab)
 
-        DA2 = New SqlCeDataAdapter("Select * from BoxTable", Cn)
-        DT2 = New DataTable
-        DA2.Fill(DT2)
+        DAB = New SqlCeDataAdapter("Select * from BoxTable", Cn)
+        dtBox = New DataTable
+        DAB.Fill(dtBox)
         ' Column 2 of BoxTable row 0 holds the last test date as text. It is matched against
         ' today's or yesterday's date string; any other value is shown as stored.
-        If DT2.Rows(0)(2).ToString = Date.Today.ToShortDateString Then
+        If dtBox.Rows(0)(2).ToString = Date.Today.ToShortDateString Then
             strLastTest = "Today"
-        ElseIf DT2.Rows(0)(2).ToString = Date.Today.AddDays(-1).ToShortDateString Then
+        ElseIf dtBox.Rows(0)(2).ToString = Date.Today.AddDays(-1).ToShortDateString Then
             strLastTest = "Yesterday"
         Else
-            strLastTest = DT2.Rows(0)(2).ToString
+            strLastTest = dtBox.Rows(0)(2).ToString
         End If
 
         ' Column 2 of row 1 holds the daily count of new words. It is edited here and saved by
         ' MenuItem2.
-        txtNewQuestion.Text = DT2.Rows(1)(2).ToString
+        txtNewQuestion.Text = dtBox.Rows(1)(2).ToString
 
         ' GetStatistic reads txtNewQuestion, so it must run after the text box is filled.
         GetStatistic()
@@ -60,10 +60,10 @@ Partial Public Class frmHistory
         blnBox3 = False
         blnBox4 = False
         blnBox5 = False
-        intAll = DT.Rows.Count
-        For i = 0 To DT2.Rows.Count - 1
+        intAll = dtVocab.Rows.Count
+        For i = 0 To dtBox.Rows.Count - 1
             ' blnBox has 31 slots (0 to 30), so BoxTable may have at most 31 rows.
-            blnBox(i) = DT2.Rows(i)(1)
+            blnBox(i) = dtBox.Rows(i)(1)
         Next
         ' A stage counts as due only when every flag in its group is true: 0-1 for "2-2", 2-5 for
         ' "3-4", 6-13 for "4-8" and 14-28 for "5-15".
@@ -73,22 +73,22 @@ Partial Public Class frmHistory
         If blnBox(0) And blnBox(1) Then blnBox2 = True
         Dim TodayQ As Integer = 0
         For i = 0 To intAll - 1
-            If DT.Rows(i)(3) = "Finished" Then intFinish += 1
+            If dtVocab.Rows(i)(3) = "Finished" Then intFinish += 1
             If blnBox5 = True Then
-                If DT.Rows(i)(3) = "5-15" Then intReady += 1
+                If dtVocab.Rows(i)(3) = "5-15" Then intReady += 1
             End If
             If blnBox4 = True Then
-                If DT.Rows(i)(3) = "4-8" Then intReady += 1
+                If dtVocab.Rows(i)(3) = "4-8" Then intReady += 1
             End If
             If blnBox3 = True Then
-                If DT.Rows(i)(3) = "3-4" Then intReady += 1
+                If dtVocab.Rows(i)(3) = "3-4" Then intReady += 1
             End If
             If blnBox2 = True Then
-                If DT.Rows(i)(3) = "2-2" Then intReady += 1
+                If dtVocab.Rows(i)(3) = "2-2" Then intReady += 1
             End If
             ' Val gives 0 for empty or non-numeric text, and then no stage "1" word counts. With a
             ' limit of 10 and 25 such words, 10 are added.
-            If DT.Rows(i)(3) = "1" And TodayQ < Val(txtNewQuestion.Text) Then
+            If dtVocab.Rows(i)(3) = "1" And TodayQ < Val(txtNewQuestion.Text) Then
                 intReady += 1
                 TodayQ += 1
             End If
@@ -114,11 +114,11 @@ Partial Public Class frmHistory
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         ' Abs stores a negative entry as positive. Val reads empty or non-numeric text as 0, as
         ' GetStatistic does.
-        DT2.Rows(1)(2) = (Math.Abs(CInt(Val(txtNewQuestion.Text))).ToString)
-        ' The builder derives the UPDATE from DA2's select, which needs a primary key on BoxTable.
-        Dim Cb As New SqlCeCommandBuilder(DA2)
-        DA2.UpdateCommand = Cb.GetUpdateCommand
-        DA2.Update(DT2)
+        dtBox.Rows(1)(2) = (Math.Abs(CInt(Val(txtNewQuestion.Text))).ToString)
+        ' The builder derives the UPDATE from DAB's select, which needs a primary key on BoxTable.
+        Dim Cb As New SqlCeCommandBuilder(DAB)
+        DAB.UpdateCommand = Cb.GetUpdateCommand
+        DAB.Update(dtBox)
         Me.Close()
     End Sub
 
