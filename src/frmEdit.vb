@@ -1,15 +1,15 @@
 Public Class frmEdit
 
-    Dim DT As DataTable
-    Dim DA As SqlServerCe.SqlCeDataAdapter
+    Dim dtVocab As DataTable
+    Dim DAV As SqlServerCe.SqlCeDataAdapter
 
     Private Sub frmEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lstVocab.Font = New Font("Sylfaen", 15, FontStyle.Regular)
         Dim Cn As New SqlServerCe.SqlCeConnection
         Cn.ConnectionString = "Data Source=" & frmMain.strApppath & "/Data Base/" & frmMain.strDBName & ".sdf;Password=""YOUR_DATABASE_PASSWORD"""
-        DA = New SqlServerCe.SqlCeDataAdapter("Select * from VocabTable", Cn)
-        ' Made once on DA, the builder writes the added, changed and deleted rows on each Update.
-        Dim Cb As New SqlServerCe.SqlCeCommandBuilder(DA)
+        DAV = New SqlServerCe.SqlCeDataAdapter("Select * from VocabTable", Cn)
+        ' Made once on DAV, the builder writes the added, changed and deleted rows on each Update.
+        Dim Cb As New SqlServerCe.SqlCeCommandBuilder(DAV)
         FillList()
         Cursor.Current = Cursors.Default
     End Sub
@@ -19,11 +19,11 @@ Public Class frmEdit
     ''' its meaning and column 3 its stage.
     ''' </summary>
     Private Sub FillList()
-        DT = New DataTable
-        DA.Fill(DT)
+        dtVocab = New DataTable
+        DAV.Fill(dtVocab)
         lstVocab.Items.Clear()
-        For i = 0 To DT.Rows.Count - 1
-            lstVocab.Items.Add(DT.Rows(i)(1))
+        For i = 0 To dtVocab.Rows.Count - 1
+            lstVocab.Items.Add(dtVocab.Rows(i)(1))
         Next
         txtVocab.Text = ""
         txtMeaning.Text = ""
@@ -31,7 +31,7 @@ Public Class frmEdit
     End Sub
 
     Private Sub SaveVocabs()
-        DA.Update(DT)
+        DAV.Update(dtVocab)
         FillList()
     End Sub
 
@@ -45,8 +45,8 @@ Public Class frmEdit
 
     Private Sub lstVocab_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstVocab.SelectedIndexChanged
         If lstVocab.SelectedIndex >= 0 Then
-            txtVocab.Text = DT.Rows(lstVocab.SelectedIndex)(1)
-            txtMeaning.Text = DT.Rows(lstVocab.SelectedIndex)(2)
+            txtVocab.Text = dtVocab.Rows(lstVocab.SelectedIndex)(1)
+            txtMeaning.Text = dtVocab.Rows(lstVocab.SelectedIndex)(2)
             MenuItem4.Enabled = True
             MenuItem5.Enabled = True
         Else
@@ -58,20 +58,20 @@ Public Class frmEdit
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         If EmptyText() Then Exit Sub
         ' A new word starts in box 1.
-        DT.Rows.Add(Nothing, txtVocab.Text, txtMeaning.Text, "1")
+        dtVocab.Rows.Add(Nothing, txtVocab.Text, txtMeaning.Text, "1")
         SaveVocabs()
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         If EmptyText() Then Exit Sub
         ' The stage in column 3 stays as it is.
-        DT.Rows(lstVocab.SelectedIndex)(1) = txtVocab.Text
-        DT.Rows(lstVocab.SelectedIndex)(2) = txtMeaning.Text
+        dtVocab.Rows(lstVocab.SelectedIndex)(1) = txtVocab.Text
+        dtVocab.Rows(lstVocab.SelectedIndex)(2) = txtMeaning.Text
         SaveVocabs()
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        DT.Rows(lstVocab.SelectedIndex).Delete()
+        dtVocab.Rows(lstVocab.SelectedIndex).Delete()
         SaveVocabs()
     End Sub
 
